@@ -26,7 +26,7 @@ Public Class responseDataMETAR
 
     Private dewpoint_cField As Decimal
 
-    Private wind_dir_degreesField As Byte
+    Private wind_dir_degreesField As Short
 
     ''' <summary>
     ''' Byte holds 0 to 255; a larger number in the XML makes deserialization throw.
@@ -118,7 +118,7 @@ Public Class responseDataMETAR
         End Set
     End Property
 
-    Public Property wind_dir_degrees() As Byte
+    Public Property wind_dir_degrees() As Short
         Get
             Return Me.wind_dir_degreesField
         End Get
@@ -211,4 +211,39 @@ Public Class responseDataMETAR
             Me.elevation_mField = value
         End Set
     End Property
+End Class
+
+<Global.System.SerializableAttribute(),  _
+ Global.System.ComponentModel.DesignerCategoryAttribute("code"),  _
+ Global.System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True)>  _
+Public Class responseDataMETARSky_condition
+
+    <Global.System.Xml.Serialization.XmlAttributeAttribute()>
+    Public Property sky_cover As String
+
+    <Global.System.Xml.Serialization.XmlAttributeAttribute()>
+    Public Property cloud_base_ft_agl As Integer
+End Class
+
+<Global.System.SerializableAttribute(),  _
+ Global.System.ComponentModel.DesignerCategoryAttribute("code"),  _
+ Global.System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True)>  _
+Public Class responseDataMETARQuality_control_flags
+End Class
+
+<Global.System.SerializableAttribute(),  _
+ Global.System.ComponentModel.DesignerCategoryAttribute("code"),  _
+ Global.System.Xml.Serialization.XmlRootAttribute([Namespace]:="", IsNullable:=False)>  _
+Public Class response
+
+    Public Property data As responseData
+End Class
+
+<Global.System.SerializableAttribute(),  _
+ Global.System.ComponentModel.DesignerCategoryAttribute("code"),  _
+ Global.System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True)>  _
+Public Class responseData
+
+    <Global.System.Xml.Serialization.XmlElementAttribute("METAR")>
+    Public Property METAR As responseDataMETAR()
 End Class

@@ -224,3 +224,16 @@ Namespace My
         End Property
     End Class
 End Namespace
+
+Namespace My
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
+    Friend Module MySettingsProperty
+
+        Friend ReadOnly Property Settings() As Global.Metar_Monitor.My.MySettings
+            Get
+                Return Global.Metar_Monitor.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace
